@@ -42,9 +42,9 @@ Public Class Form1
 
         'Extract ICON0.PNG
         If chkIcon.Checked = False Then
-            My.Resources.ICON0.Save(crzpath & "\" & gameid & "\ICON0.PNG")
+            My.Resources.ICON0.Save(Path.Combine(crzpath, gameid, "ICON0.PNG"))
         Else
-            picPrev.BackgroundImage.Save(crzpath & "\" & gameid & "\ICON0.PNG")
+            picPrev.BackgroundImage.Save(Path.Combine(crzpath, gameid, "ICON0.PNG"))
         End If
 
         'Extract others
