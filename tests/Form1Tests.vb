@@ -169,6 +169,7 @@ Public Class Form1Tests
     Public Sub ChangeGameIDUsesTheTypedIDAndRejectsOneNot9Long()
         Browse(exe)
         Ctl("chkGameID").Checked = True
+        Assert.True(Ctl("txtGameID").Enabled)
         Ctl("txtGameID").Text = "DOOM"
         If Directory.Exists(work) Then Directory.Delete(work, True)
         Assert.Null(Start())
