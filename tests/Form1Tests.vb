@@ -14,6 +14,9 @@ Public Class Form1Tests
     Private ReadOnly game As String = Path.Combine(Path.GetTempPath(), "DOS2PS3Tests")
     Private ReadOnly exe As String = Path.Combine(game, "DOOM.EXE")
     Private ReadOnly work As String = Path.GetTempPath() & "DOStoPS3_" & DateTime.Now.ToString("M-d-yy")
+    Private ReadOnly pkg As String = Path.Combine(Path.GetTempPath(), "DOS2PS3Tests.pkg")
+    ' Reads the package's files byte for byte as text.
+    Private Shared ReadOnly Latin1 As Encoding = Encoding.GetEncoding(28591)
     Private said As String
 
     Public Sub New()
@@ -25,6 +28,7 @@ Public Class Form1Tests
     Public Sub Dispose() Implements IDisposable.Dispose
         form.Close()
         Directory.Delete(game, True)
+        File.Delete(pkg)
     End Sub
 
     Private Function Ctl(ByVal name As String) As Object
@@ -59,14 +63,9 @@ Public Class Form1Tests
         Ctl("btnBrowse").PerformClick()
     End Sub
 
-    Private Shared Function Text(ByVal bytes As Byte()) As String
-        Return Encoding.GetEncoding(28591).GetString(bytes)
-    End Function
-
     ' Clicks Start and saves the .pkg where the save dialog is told; returns the files in it by
     ' path, or Nothing when no .pkg was saved.
     Private Function Start() As Dictionary(Of String, String)
-        Dim pkg As String = Path.Combine(Path.GetTempPath(), "DOS2PS3Tests.pkg")
         File.Delete(pkg)
         Answer(pkg)
         Ctl("btnStart").PerformClick()
@@ -76,7 +75,7 @@ Public Class Form1Tests
                                             Function(e)
                                                 Using data As New MemoryStream
                                                     e.Open().CopyTo(data)
-                                                    Return Text(data.ToArray())
+                                                    Return Latin1.GetString(data.ToArray())
                                                 End Using
                                             End Function)
         End Using
@@ -131,7 +130,7 @@ Public Class Form1Tests
         Ctl("chkIcon").Checked = True
         Assert.Equal(New Size(10, 10), Ctl("picPrev").BackgroundImage.Size)
         Browse(exe)
-        Using packed As New Bitmap(New MemoryStream(Encoding.GetEncoding(28591).GetBytes(Start()("DOOM00000/ICON0.PNG"))))
+        Using packed As New Bitmap(New MemoryStream(Latin1.GetBytes(Start()("DOOM00000/ICON0.PNG"))))
             Assert.Equal(New Size(10, 10), packed.Size)
         End Using
         Ctl("chkIcon").Checked = False
@@ -189,18 +188,18 @@ Public Class Form1Tests
         File.WriteAllText(Path.Combine(game, "DOOM.WAD"), "levels")
         Browse(exe)
         Ctl("txtTitle").Text = title
-        Dim pkg As Dictionary(Of String, String) = Start()
+        Dim packed As Dictionary(Of String, String) = Start()
         Assert.False(Directory.Exists(work))
-        Assert.Equal("levels", pkg("DOOM00000/USRDIR/DOOM.WAD"))
-        Assert.StartsWith("Stand-in for EBOOT.BIN", pkg("DOOM00000/USRDIR/EBOOT.BIN"))
-        Assert.Contains("key_esc", pkg("DOOM00000/USRDIR/.dosbox/mapper-0.74.map"))
-        Assert.EndsWith("[autoexec]" & vbLf & vbNewLine & "mount c /dev_hdd0/game/DOOM00000/USRDIR/" & vbNewLine & "c:\" & vbNewLine & "DOOM.EXE", pkg("DOOM00000/USRDIR/.dosbox/dosbox-0.74.conf"))
-        Using icon As New Bitmap(New MemoryStream(Encoding.GetEncoding(28591).GetBytes(pkg("DOOM00000/ICON0.PNG"))))
+        Assert.Equal("levels", packed("DOOM00000/USRDIR/DOOM.WAD"))
+        Assert.StartsWith("Stand-in for EBOOT.BIN", packed("DOOM00000/USRDIR/EBOOT.BIN"))
+        Assert.Contains("key_esc", packed("DOOM00000/USRDIR/.dosbox/mapper-0.74.map"))
+        Assert.EndsWith("[autoexec]" & vbLf & vbNewLine & "mount c /dev_hdd0/game/DOOM00000/USRDIR/" & vbNewLine & "c:\" & vbNewLine & "DOOM.EXE", packed("DOOM00000/USRDIR/.dosbox/dosbox-0.74.conf"))
+        Using icon As New Bitmap(New MemoryStream(Latin1.GetBytes(packed("DOOM00000/ICON0.PNG"))))
             Assert.Equal(New Size(320, 176), icon.Size)
         End Using
         ' Where the template's index puts TITLE's data: data table start + the 10th entry's offset.
-        Dim sfo As String = pkg("DOOM00000/PARAM.SFO")
-        Dim bytes As Byte() = Encoding.GetEncoding(28591).GetBytes(sfo)
+        Dim sfo As String = packed("DOOM00000/PARAM.SFO")
+        Dim bytes As Byte() = Latin1.GetBytes(sfo)
         Dim at As Integer = BitConverter.ToInt32(bytes, 12) + BitConverter.ToInt32(bytes, 20 + 9 * 16 + 12)
         Assert.Equal(Strings.Left(title, 127).PadRight(128, ChrW(0)) & "DOOM00000" & New String(ChrW(0), 7) & "01.00" & New String(ChrW(0), 3), sfo.Substring(at))
     End Sub
