@@ -69,8 +69,8 @@ Public Class Form1
             Next
         End If
         ' Fixed widths: 128-byte title, 9-character ID plus 7 nulls (16 bytes), then "01.00" plus
-        ' 2 nulls (8 bytes). ASCII turns any non-ASCII character into '?', so each character stays
-        ' one byte and the widths hold.
+        ' 2 nulls and the array's spare last byte (8 bytes). ASCII turns any non-ASCII character
+        ' into '?', so each character stays one byte and the widths hold.
         Dim TitleID As Byte() = Encoding.ASCII.GetBytes(Title & gameid & ChrW(0) & ChrW(0) & ChrW(0) & ChrW(0) & ChrW(0) & ChrW(0) & ChrW(0) & "01.00" & ChrW(0) & ChrW(0))
         Dim PSPParam As Byte() = New Byte((My.Resources.PARAM.Length + TitleID.Length) + 1 - 1) {}
         My.Resources.PARAM.CopyTo(PSPParam, 0)
@@ -113,7 +113,7 @@ Public Class Form1
         FileIO.FileSystem.WriteAllText(crzpath & "\config.conf", appver, False)
 
         ' The child process inherits this environment because UseShellExecute is False.
-        System.Environment.SetEnvironmentVariable("HOME", Chr(34) + crzpath + Chr(34))
+        System.Environment.SetEnvironmentVariable("HOME", crzpath)
         Dim CrunchHD As New Process
         CrunchHD.StartInfo.FileName = crzpath & "\psn_package_npdrm.exe"
         CrunchHD.StartInfo.Arguments = "config.conf " & Chr(34) & gameid & Chr(34)
@@ -220,14 +220,21 @@ Public Class Form1
                 .InitialDirectory = Application.StartupPath
                 .ShowDialog()
                 If .FileName <> "" Then
-                    picPrev.BackgroundImage = New Bitmap(.FileName)
+                    ' A copy, so the PNG file is not kept locked; the image it replaces is freed.
+                    Dim oldicon As Image = picPrev.BackgroundImage
+                    Using png As New Bitmap(.FileName)
+                        picPrev.BackgroundImage = New Bitmap(png)
+                    End Using
+                    oldicon.Dispose()
                 Else
                     ' Unchecking runs this handler again, which restores the default icon.
                     chkIcon.Checked = False
                 End If
             End With
         Else
+            Dim oldicon As Image = picPrev.BackgroundImage
             picPrev.BackgroundImage = New Bitmap(My.Resources.ICON0)
+            oldicon.Dispose()
         End If
     End Sub
 
