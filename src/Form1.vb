@@ -13,27 +13,27 @@ Public Class Form1
 
         Dim appver, contentid, randnums As String
         Dim randgen As Random, i As Integer
-        Dim crzpath As String
+        Dim workpath As String
 
         Dim dir As DateTime = DateTime.Now
-        crzpath = Path.GetTempPath & "DOStoPS3_" & dir.ToString("M-d-yy")
+        workpath = Path.GetTempPath & "DOStoPS3_" & dir.ToString("M-d-yy")
         ' The work folder is named by date, so a same-day rerun would reuse it. Clearing it first
         ' drops leftovers from that earlier build.
-        If FileIO.FileSystem.DirectoryExists(crzpath) Then FileIO.FileSystem.DeleteDirectory(crzpath, FileIO.DeleteDirectoryOption.DeleteAllContents)
+        If FileIO.FileSystem.DirectoryExists(workpath) Then FileIO.FileSystem.DeleteDirectory(workpath, FileIO.DeleteDirectoryOption.DeleteAllContents)
 
-        FileIO.FileSystem.CreateDirectory(crzpath & "\" & gameid & "\USRDIR\.dosbox")
+        FileIO.FileSystem.CreateDirectory(workpath & "\" & gameid & "\USRDIR\.dosbox")
 
         'Extract EBOOT
-        ResourceSave(My.Resources.EBOOT, crzpath & "\" & gameid & "\USRDIR\EBOOT.BIN")
+        ResourceSave(My.Resources.EBOOT, workpath & "\" & gameid & "\USRDIR\EBOOT.BIN")
 
         'Create mapper-0.74.map
         If chkBinds.Checked = False Then
-            My.Computer.FileSystem.WriteAllText(crzpath & "\" & gameid & "\USRDIR\.dosbox\mapper-0.74.map", My.Resources.mapper_0_74, False)
+            My.Computer.FileSystem.WriteAllText(workpath & "\" & gameid & "\USRDIR\.dosbox\mapper-0.74.map", My.Resources.mapper_0_74, False)
         Else
             ' This file comes from chkBinds_CheckedChanged. Leaving here, like the other early
             ' exits, skips the cleanup at the end.
             If FileIO.FileSystem.FileExists(Path.GetTempPath & "mapper-0.74.map") Then
-                FileIO.FileSystem.CopyFile(Path.GetTempPath & "mapper-0.74.map", crzpath & "\" & gameid & "\USRDIR\.dosbox\mapper-0.74.map", True)
+                FileIO.FileSystem.CopyFile(Path.GetTempPath & "mapper-0.74.map", workpath & "\" & gameid & "\USRDIR\.dosbox\mapper-0.74.map", True)
             Else
                 MsgBox("File not found: " & Path.GetTempPath & "mapper-0.74.map", MsgBoxStyle.Critical)
                 Exit Sub
@@ -42,20 +42,20 @@ Public Class Form1
 
         'Extract ICON0.PNG
         If chkIcon.Checked = False Then
-            My.Resources.ICON0.Save(Path.Combine(crzpath, gameid, "ICON0.PNG"))
+            My.Resources.ICON0.Save(Path.Combine(workpath, gameid, "ICON0.PNG"))
         Else
-            picPrev.BackgroundImage.Save(Path.Combine(crzpath, gameid, "ICON0.PNG"))
+            picPrev.BackgroundImage.Save(Path.Combine(workpath, gameid, "ICON0.PNG"))
         End If
 
         'Extract others
-        ResourceSave(My.Resources.cyggcc_s_1, crzpath & "\cyggcc_s-1.dll")
-        ResourceSave(My.Resources.cygwin1, crzpath & "\cygwin1.dll")
-        ResourceSave(My.Resources.cygz, crzpath & "\cygz.dll")
-        ResourceSave(My.Resources.libeay32, crzpath & "\libeay32.dll")
-        ResourceSave(My.Resources.zlib1, crzpath & "\zlib1.dll")
-        ResourceSave(My.Resources.psn_package_npdrm, crzpath & "\psn_package_npdrm.exe")
-        ResourceSave(My.Resources.app_priv_341, crzpath & "\.ps3\app-priv-341")
-        ResourceSave(My.Resources.app_priv_355, crzpath & "\.ps3\app-priv-355")
+        ResourceSave(My.Resources.cyggcc_s_1, workpath & "\cyggcc_s-1.dll")
+        ResourceSave(My.Resources.cygwin1, workpath & "\cygwin1.dll")
+        ResourceSave(My.Resources.cygz, workpath & "\cygz.dll")
+        ResourceSave(My.Resources.libeay32, workpath & "\libeay32.dll")
+        ResourceSave(My.Resources.zlib1, workpath & "\zlib1.dll")
+        ResourceSave(My.Resources.psn_package_npdrm, workpath & "\psn_package_npdrm.exe")
+        ResourceSave(My.Resources.app_priv_341, workpath & "\.ps3\app-priv-341")
+        ResourceSave(My.Resources.app_priv_355, workpath & "\.ps3\app-priv-355")
 
         'Create PARAM.sfo
         Dim Title As String = txtTitle.Text
@@ -76,18 +76,18 @@ Public Class Form1
         My.Resources.PARAM.CopyTo(PSPParam, 0)
         ' The title fields go right after the PARAM template bytes.
         TitleID.CopyTo(PSPParam, My.Resources.PARAM.Length)
-        ResourceSave(PSPParam, crzpath & "\" & gameid & "\PARAM.SFO")
+        ResourceSave(PSPParam, workpath & "\" & gameid & "\PARAM.SFO")
 
         'Create dosbox.conf
         If chkOptions.Checked = False Then
             ' The added lines mount the install folder as C:, switch to it and run the exe. The
             ' path uses the ID, so it must match the package folder.
-            FileIO.FileSystem.WriteAllText(crzpath & "\" & gameid & "\USRDIR\.dosbox\dosbox-0.74.conf", ResourceRead(My.Resources.dosbox_0_74) & vbNewLine & "mount c /dev_hdd0/game/" & gameid & "/USRDIR/" & vbNewLine & "c:\" & vbNewLine & Path.GetFileName(txtExe.Text), False)
+            FileIO.FileSystem.WriteAllText(workpath & "\" & gameid & "\USRDIR\.dosbox\dosbox-0.74.conf", ResourceRead(My.Resources.dosbox_0_74) & vbNewLine & "mount c /dev_hdd0/game/" & gameid & "/USRDIR/" & vbNewLine & "c:\" & vbNewLine & Path.GetFileName(txtExe.Text), False)
         Else
             If FileIO.FileSystem.FileExists(Path.GetTempPath & "dosbox-0.74.conf") Then
                 Dim dosconf As String = FileIO.FileSystem.ReadAllText(Path.GetTempPath & "dosbox-0.74.conf")
                 dosconf = dosconf + vbNewLine + "mount c /dev_hdd0/game/" + gameid + "/USRDIR/" + vbNewLine + "c:\" + vbNewLine + Path.GetFileName(txtExe.Text)
-                FileIO.FileSystem.WriteAllText(crzpath & "\" & gameid & "\USRDIR\.dosbox\dosbox-0.74.conf", dosconf, False)
+                FileIO.FileSystem.WriteAllText(workpath & "\" & gameid & "\USRDIR\.dosbox\dosbox-0.74.conf", dosconf, False)
             Else
                 MsgBox("File not found: " & Path.GetTempPath & "dosbox-0.74.conf", MsgBoxStyle.Critical)
                 Exit Sub
@@ -95,7 +95,7 @@ Public Class Form1
         End If
 
         'Extract the EXE
-        FileIO.FileSystem.CopyDirectory(Path.GetDirectoryName(txtExe.Text), crzpath & "\" & gameid & "\USRDIR", True)
+        FileIO.FileSystem.CopyDirectory(Path.GetDirectoryName(txtExe.Text), workpath & "\" & gameid & "\USRDIR", True)
 
         randgen = New Random
         randnums = ""
@@ -110,23 +110,23 @@ Public Class Form1
 
         'Create config.conf
         appver = vbNewLine & "Content-ID = " & contentid & vbNewLine & "k_licensee = 0x00000000000000000000000000000000" & vbNewLine & "DRM_Type = Free" & vbNewLine & "Content_Type = Game_Exec" & vbNewLine & "PackageVersion = 01.00" & vbNewLine
-        FileIO.FileSystem.WriteAllText(crzpath & "\config.conf", appver, False)
+        FileIO.FileSystem.WriteAllText(workpath & "\config.conf", appver, False)
 
         ' The child process inherits this environment because UseShellExecute is False.
-        System.Environment.SetEnvironmentVariable("HOME", crzpath)
+        System.Environment.SetEnvironmentVariable("HOME", workpath)
         Dim CrunchHD As New Process
-        CrunchHD.StartInfo.FileName = crzpath & "\psn_package_npdrm.exe"
+        CrunchHD.StartInfo.FileName = workpath & "\psn_package_npdrm.exe"
         CrunchHD.StartInfo.Arguments = "config.conf " & Chr(34) & gameid & Chr(34)
         CrunchHD.StartInfo.UseShellExecute = False
         ' config.conf and the ID folder are given as relative paths, so they resolve against this
         ' folder.
-        CrunchHD.StartInfo.WorkingDirectory = crzpath
+        CrunchHD.StartInfo.WorkingDirectory = workpath
         CrunchHD.Start()
         CrunchHD.WaitForExit()
 
         ' The exit code is not checked. Whether the expected .pkg file exists is the only sign of
         ' success.
-        Dim pkgfile As String = crzpath & "\" & contentid & ".pkg"
+        Dim pkgfile As String = workpath & "\" & contentid & ".pkg"
         If My.Computer.FileSystem.FileExists(pkgfile) Then
             Dim dialog As New SaveFileDialog
             With dialog
@@ -144,7 +144,7 @@ Public Class Form1
             MsgBox("Failed", MsgBoxStyle.Critical)
         End If
 
-        If FileIO.FileSystem.DirectoryExists(crzpath) Then FileIO.FileSystem.DeleteDirectory(crzpath, FileIO.DeleteDirectoryOption.DeleteAllContents)
+        If FileIO.FileSystem.DirectoryExists(workpath) Then FileIO.FileSystem.DeleteDirectory(workpath, FileIO.DeleteDirectoryOption.DeleteAllContents)
     End Sub
 
     ''' <summary>
