@@ -11,7 +11,7 @@ Public Class Form1
 
         Dim gameid As String = txtGameID.Text
 
-        Dim appver, contentid, randnums As String
+        Dim config, contentid, randnums As String
         Dim randgen As Random, i As Integer
         Dim workpath As String
 
@@ -109,8 +109,8 @@ Public Class Form1
         contentid = "UP0001-" & gameid & "_00-" & randnums
 
         'Create config.conf
-        appver = vbNewLine & "Content-ID = " & contentid & vbNewLine & "k_licensee = 0x00000000000000000000000000000000" & vbNewLine & "DRM_Type = Free" & vbNewLine & "Content_Type = Game_Exec" & vbNewLine & "PackageVersion = 01.00" & vbNewLine
-        FileIO.FileSystem.WriteAllText(workpath & "\config.conf", appver, False)
+        config = vbNewLine & "Content-ID = " & contentid & vbNewLine & "k_licensee = 0x00000000000000000000000000000000" & vbNewLine & "DRM_Type = Free" & vbNewLine & "Content_Type = Game_Exec" & vbNewLine & "PackageVersion = 01.00" & vbNewLine
+        FileIO.FileSystem.WriteAllText(workpath & "\config.conf", config, False)
 
         ' The child process inherits this environment because UseShellExecute is False.
         System.Environment.SetEnvironmentVariable("HOME", workpath)
