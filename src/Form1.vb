@@ -15,8 +15,7 @@ Public Class Form1
         Dim randgen As Random, i As Integer
         Dim workpath As String
 
-        Dim dir As DateTime = DateTime.Now
-        workpath = Path.GetTempPath & "DOStoPS3_" & dir.ToString("M-d-yy")
+        workpath = Path.GetTempPath & "DOStoPS3_" & DateTime.Now.ToString("M-d-yy")
         ' The work folder is named by date, so a same-day rerun would reuse it. Clearing it first
         ' drops leftovers from that earlier build.
         If FileIO.FileSystem.DirectoryExists(workpath) Then FileIO.FileSystem.DeleteDirectory(workpath, FileIO.DeleteDirectoryOption.DeleteAllContents)
@@ -157,9 +156,8 @@ Public Class Form1
         tmpstream.Close()
     End Sub
 
-    Private Function ResourceRead(ByVal Resource As Byte()) As Object
-        Dim ResourceString As String = Encoding.UTF8.GetString(Resource)
-        Return ResourceString
+    Private Function ResourceRead(ByVal Resource As Byte()) As String
+        Return Encoding.UTF8.GetString(Resource)
     End Function
 
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
