@@ -60,10 +60,10 @@ Public Class Form1
         Dim Title As String = txtTitle.Text
         ' The title field is always 128 characters: a long title is cut to 127 plus one null, and
         ' a short one gets 128 minus its length nulls (for example, "Doom" gets 124).
-        If Title.Length > &H7F Then
+        If Title.Length > 127 Then
             Title = Strings.Left(Title, 127) & ChrW(0)
         Else
-            For i = 0 To &H7F - Title.Length
+            For i = 0 To 127 - Title.Length
                 Title = Title + ChrW(0)
             Next
         End If
@@ -71,7 +71,7 @@ Public Class Form1
         ' 2 nulls and the array's spare last byte (8 bytes). ASCII turns any non-ASCII character
         ' into '?', so each character stays one byte and the widths hold.
         Dim TitleID As Byte() = Encoding.ASCII.GetBytes(Title & gameid & ChrW(0) & ChrW(0) & ChrW(0) & ChrW(0) & ChrW(0) & ChrW(0) & ChrW(0) & "01.00" & ChrW(0) & ChrW(0))
-        Dim PSPParam As Byte() = New Byte((My.Resources.PARAM.Length + TitleID.Length) + 1 - 1) {}
+        Dim PSPParam As Byte() = New Byte(My.Resources.PARAM.Length + TitleID.Length) {}
         My.Resources.PARAM.CopyTo(PSPParam, 0)
         ' The title fields go right after the PARAM template bytes.
         TitleID.CopyTo(PSPParam, My.Resources.PARAM.Length)
